@@ -21,8 +21,12 @@ Module GNS
     Dim __WriterSettings As StreamWriter
     Dim __ReaderSettings As StreamReader
 
+    Dim __Application_Language As String
+    Dim __DOOPERATIONS As Integer
+    Dim __Init_Time_Pack_PPR As Integer
+
     Sub Main()
-        Clear()
+        frmLog.Clear()
         __Application__Config__()
         __Application__Language__()
         Write_Settings()

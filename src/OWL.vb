@@ -278,13 +278,18 @@ End Structure
 
 ''' <summary>
 ''' The base constructor runs before the OWL constructor body, so every instance calls Lock
-''' once.
+''' once, and Unlock once when the server's garbage collection finalizes it.
 ''' </summary>
 <ComVisible(False)> _
 Public Class ReferenceCountedObject
     Public Sub New()
         SOSTraza("OWL.vb: NEW!")
         ExeCOMServer.Instance.Lock()
+    End Sub
+
+    Protected Overrides Sub Finalize()
+        ExeCOMServer.Instance.Unlock()
+        MyBase.Finalize()
     End Sub
 End Class
 

@@ -1,8 +1,8 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Settings dialog. OK and Cancel only hide it and set result, so the caller can read result
-''' afterwards and show the same instance again.
+''' Settings dialog. OK and Cancel set result and end the modal dialog by its DialogResult, so the
+''' caller can read result afterwards and show the same instance again.
 ''' </summary>
 Friend Class frmConfig
 	Inherits System.Windows.Forms.Form
@@ -24,6 +24,7 @@ Friend Class frmConfig
 	
 	Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
 		m_bResult = False
+		Me.DialogResult = Windows.Forms.DialogResult.Cancel
 		Me.Hide()
 	End Sub
 	
@@ -32,6 +33,7 @@ Friend Class frmConfig
 	
 	Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
 		m_bResult = True
+		Me.DialogResult = Windows.Forms.DialogResult.OK
 		Me.Hide()
 	End Sub
 	

@@ -94,7 +94,7 @@ Public Module Inicio
         SOSTraza("-----------------------------")
 
         SOSTraza("Arrancamos")
-        feedbackfuncs = New GNS.Inicio.MyFeed
+        feedbackfuncs = New Inicio.MyFeed
 
 
         g_bSystemLoading = True
