@@ -47,6 +47,7 @@ Public Class GNSAsyncSocketListener
         Try
             bytesRead = handler.EndReceive(ar)
         Catch ex As SocketException
+            ' A connection reset by the client ends as a closed one.
         End Try
         If bytesRead = 0 Then
             handler.Close()
