@@ -14,6 +14,7 @@ Public Class ProgramFixture
 
     Public ReadOnly Port As Integer = FreePort(20000)
     Public ReadOnly LogFolder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+    Public ReadOnly LogFile As String = Path.Combine(LogFolder, "GNS.log")
     ''' <summary>The hand box's title and labels once its first second has passed.</summary>
     Public ReadOnly StartView As String
     Private ReadOnly _program As New Thread(AddressOf Inicio.Main)
@@ -69,19 +70,24 @@ Public Class ProgramFixture
 
     ''' <summary>The lines that action adds to the log file.</summary>
     Public Function NewLogLines(ByVal action As MethodInvoker) As String
-        Dim file As String = Path.Combine(LogFolder, "GNS.log")
-        Dim before As String = If(IO.File.Exists(file), IO.File.ReadAllText(file), "")
+        Dim before As String = If(File.Exists(LogFile), File.ReadAllText(LogFile), "")
         action()
-        Return IO.File.ReadAllText(file).Substring(before.Length)
+        Return File.ReadAllText(LogFile).Substring(before.Length)
+    End Function
+
+    ''' <summary>Waits until a visible open form matches, and returns it.</summary>
+    Public Shared Function WaitForForm(ByVal match As Func(Of Form, Boolean)) As Form
+        Dim form As Form = Nothing
+        WaitFor(Function()
+                    form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso match(f))
+                    Return form IsNot Nothing
+                End Function)
+        Return form
     End Function
 
     ''' <summary>Waits for the open form titled title and clicks its button named button.</summary>
     Public Shared Sub Answer(ByVal title As String, ByVal button As String)
-        Dim form As Form = Nothing
-        WaitFor(Function()
-                    form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Text = title AndAlso f.Visible)
-                    Return form IsNot Nothing
-                End Function)
+        Dim form As Form = WaitForForm(Function(f) f.Text = title)
         form.Invoke(New MethodInvoker(Sub() form.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()))
     End Sub
 End Class

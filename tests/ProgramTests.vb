@@ -21,7 +21,7 @@ Public Class ProgramTests
         Assert.Equal("Good Night System|N.A.|Waiting...|N.A.", _program.StartView)
         Assert.True(ProgramFixture.OnUI(Function() g_handBox.TopMost))
         Assert.Equal(_program.Port, gLocalPort)
-        Assert.Contains("Starting new session", File.ReadAllText(Path.Combine(_program.LogFolder, "GNS.log")))
+        Assert.Contains("Starting new session", File.ReadAllText(_program.LogFile))
     End Sub
 
     <Fact>
@@ -154,11 +154,7 @@ Public Class ProgramTests
     ''' <summary>Opens Configuration as its button does, and acts on the dialog.</summary>
     Private Shared Sub RunSetup(ByVal act As Action(Of frmConfig))
         g_handBox.BeginInvoke(New MethodInvoker(AddressOf g_handBox.cmdConfig.PerformClick))
-        Dim dialog As frmConfig = Nothing
-        ProgramFixture.WaitFor(Function()
-                                   dialog = Application.OpenForms.OfType(Of frmConfig)().FirstOrDefault(Function(f) f.Visible)
-                                   Return dialog IsNot Nothing
-                               End Function)
+        Dim dialog As frmConfig = CType(ProgramFixture.WaitForForm(Function(f) TypeOf f Is frmConfig), frmConfig)
         dialog.Invoke(New MethodInvoker(Sub() act(dialog)))
         ProgramFixture.WaitFor(Function() Not inConfig)
     End Sub
