@@ -18,7 +18,7 @@ Module Program
         While COMNative.CoCreateInstance(New Guid(OWL.ClassId), IntPtr.Zero, CLSCTX.LOCAL_SERVER, IID_IDispatch, pOwl) <> COMHelper.S_OK
             Thread.Sleep(100)
         End While
-        While Not Inicio.g_handBox.IsHandleCreated
+        While Not Inicio.g_handBox.InvokeRequired
             Thread.Sleep(100)
         End While
 
