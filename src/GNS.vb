@@ -84,8 +84,8 @@ Module GNS
     End Sub
     Private Sub Read_Language_default()
         __LanguageFileName = __LanguageFileName.Replace(".lng", "")
-        Dim __language As String = __LanguageFileName.Remove(0, __LanguageFileName.Length - 9)
-        __LanguageFileName = __LanguageFileName.Replace(__language, "") + "default.lng"
+        Dim __language As String = __LanguageFileName.Remove(0, InStrRev(__LanguageFileName, "\"))
+        __LanguageFileName = __LanguageFileName.Substring(0, __LanguageFileName.Length - __language.Length) + "default.lng"
 
         Read_Language()
     End Sub
@@ -94,22 +94,21 @@ Module GNS
         Dim key As String
         Dim value As String
         Dim operation As String
-        Dim __StreamReader As New StreamReader(__LanguageFileName)
+        __CurrentLanguage.Clear()
+        Using __StreamReader As New StreamReader(__LanguageFileName)
 
-        While Not __StreamReader.EndOfStream
-            operation = __StreamReader.ReadLine()
-            ' Lines without "=" are skipped. The key is the text before the first "=" and the
-            ' value keeps any later "=", so "a=b=c" gives key "a" and value "b=c".
-            If operation.Length > 0 And InStr(operation, "=") <> 0 Then
-                key = Mid(operation, 1, InStr(operation, "=") - 1)
-                value = Mid(operation, InStr(operation, "=") + 1)
-                ' The dictionary is never cleared and Add throws on a key already present, so each
-                ' key may be added only once across all loads.
-                __CurrentLanguage.Add(key, value)
-            End If
-        End While
-
-        __StreamReader.Close()
+            While Not __StreamReader.EndOfStream
+                operation = __StreamReader.ReadLine()
+                ' Lines without "=" are skipped. The key is the text before the first "=" and the
+                ' value keeps any later "=", so "a=b=c" gives key "a" and value "b=c".
+                If operation.Length > 0 And InStr(operation, "=") <> 0 Then
+                    key = Mid(operation, 1, InStr(operation, "=") - 1)
+                    value = Mid(operation, InStr(operation, "=") + 1)
+                    ' The dictionary is cleared at each load, and Add throws on a key repeated in the file.
+                    __CurrentLanguage.Add(key, value)
+                End If
+            End While
+        End Using
     End Sub
     Private Sub Write_Language()
         Dim __StreamWriter As New StreamWriter(__LanguageFileName, False, Encoding.Default)

@@ -15,8 +15,7 @@ Public Class Log
 
     Public Sub New(ByVal _operation As String)
         Me.__operation = _operation
-        ' "hh" is a 12-hour clock with no AM/PM, so 01:00 and 13:00 both print "01".
-        Me.__operation_time = Date.Now.Date.ToString("dd-MM-yyyy") + " " + Date.Now.ToString("hh:mm:ss")
+        Me.__operation_time = Date.Now.Date.ToString("dd-MM-yyyy") + " " + Date.Now.ToString("HH:mm:ss")
     End Sub
 
 

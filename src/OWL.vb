@@ -400,9 +400,9 @@ Friend Class SimpleObjectClassFactory
             System.Runtime.InteropServices.Marshal.ThrowExceptionForHR(COMHelper.CLASS_E_NOAGGREGATION)
         End If
 
-        ' Accepts the class GUID, IDispatch or IUnknown, and any other IID gets E_NOINTERFACE.
-        ' Each call creates a new OWL and returns its ComClass-generated _OWL interface.
-        If riid = New Guid(OWL.ClassId) OrElse riid = New Guid("00020400-0000-0000-C000-000000000046") OrElse riid = New Guid("00000000-0000-0000-C000-000000000046") Then
+        ' Accepts the _OWL interface GUID, IDispatch or IUnknown, and any other IID gets
+        ' E_NOINTERFACE. Each call creates a new OWL and returns its ComClass-generated _OWL interface.
+        If riid = New Guid(OWL.InterfaceId) OrElse riid = New Guid("00020400-0000-0000-C000-000000000046") OrElse riid = New Guid("00000000-0000-0000-C000-000000000046") Then
             ' Create the instance & get the COM Callable Wrapper (the corresponding VTable which defines the interfaces we're exposing.                
             ppvObject = System.Runtime.InteropServices.Marshal.GetComInterfaceForObject(New OWL(), GetType(OWL).GetInterface("_OWL"))
         Else

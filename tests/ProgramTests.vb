@@ -63,6 +63,8 @@ Public Class ProgramTests
         Finally
             Marshal.Release(pOwl)
         End Try
+        Assert.Equal(COMHelper.S_OK, COMNative.CoCreateInstance(New Guid(OWL.ClassId), IntPtr.Zero, CLSCTX.LOCAL_SERVER, New Guid(OWL.InterfaceId), pOwl))
+        Marshal.Release(pOwl)
     End Sub
 
     <Fact>
