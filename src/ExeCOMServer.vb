@@ -34,15 +34,13 @@ Friend NotInheritable Class ExeCOMServer
     Private Sub PreMessageLoop()
         Dim hr As Integer
         ' Register Class Factory
-        Dim IID_SimpleObject As Guid = New Guid("bea72ac7-0495-4dd6-89ce-47d9c1a5e7f3")
-
         ' REGCLS.MULTIPLEUSE means is able to create multiple instances from the same EXE
         ' REGCLS.SUSPENDED | REGCLS.MULTIPLEUSE is useful when using a "Activator" Class Factory
         '  this registration flag means the class object is created in a suspended state such
         '  that when an instance is created from it from another process, the Run message loop
         '  does not process the "Activator" object's IClassFactory::CreateInstance() call until
         '  the other process finishes CoCreateInstance() and AddRef() on all interfaces.
-        hr = COMNative.CoRegisterClassObject(IID_SimpleObject, New SimpleObjectClassFactory(), CLSCTX.LOCAL_SERVER, REGCLS.MULTIPLEUSE Or REGCLS.SUSPENDED, _cookieSimpleObj)
+        hr = COMNative.CoRegisterClassObject(New Guid(OWL.ClassId), New SimpleObjectClassFactory(), CLSCTX.LOCAL_SERVER, REGCLS.MULTIPLEUSE Or REGCLS.SUSPENDED, _cookieSimpleObj)
 
         If hr <> 0 Then
             Throw New ApplicationException("CoRegisterClassObject failed w/err 0x" + hr.ToString("X"))

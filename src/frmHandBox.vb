@@ -11,7 +11,7 @@ Public Class frmHandBox
 	''' </summary>
 	Public Function AnalizeMessage(ByRef strrx As String) As String
 		g_secsSinceLastPoll = 0
-		If strrx.Contains("LPing") Then
+		If strrx.Contains(EOMLUA) Then
             SyncLock _sync
                 Return g_packNum & "#s#" & g_lastStatus & "#lt#" & g_lastTimeout & "#ct#" & g_currTimeout & VB.vbLf
             End SyncLock
