@@ -231,33 +231,33 @@ L0:
 
 #Region "DWORD translation routines"
     Public Function LunStrToIp(ByRef str_Renamed As String, ByRef a As Integer, ByRef b As Integer, ByRef c As Integer, ByRef d As Integer) As Integer
-        Dim dp, soojoo, next_time As Short
-        Dim sparked(3) As String
+        Dim part, pos, partStart As Short
+        Dim parts(3) As String
 
-        dp = 0
-        next_time = 1
-        For soojoo = 1 To Len(str_Renamed)
-            If Mid(str_Renamed, soojoo, 1) = "." Then
-                sparked(dp) = Mid(str_Renamed, next_time, soojoo - next_time)
-                If Len(sparked(dp)) < 1 Then Return -1
-                If dp = 3 Then Return -1
-                dp = CShort(dp + 1)
-                next_time = CShort(soojoo + 1)
+        part = 0
+        partStart = 1
+        For pos = 1 To Len(str_Renamed)
+            If Mid(str_Renamed, pos, 1) = "." Then
+                parts(part) = Mid(str_Renamed, partStart, pos - partStart)
+                If Len(parts(part)) < 1 Then Return -1
+                If part = 3 Then Return -1
+                part = CShort(part + 1)
+                partStart = CShort(pos + 1)
             End If
         Next
 
-        ' After the loop, soojoo is Len + 1, so this takes everything after the last dot.
-        sparked(dp) = Mid(str_Renamed, next_time, soojoo - next_time)
-        If dp <> 3 Then
+        ' After the loop, pos is Len + 1, so this takes everything after the last dot.
+        parts(part) = Mid(str_Renamed, partStart, pos - partStart)
+        If part <> 3 Then
             Return -1
         End If
 
         On Error GoTo bad_ip_str
 
-        a = CInt(sparked(0))
-        b = CInt(sparked(1))
-        c = CInt(sparked(2))
-        d = CInt(sparked(3))
+        a = CInt(parts(0))
+        b = CInt(parts(1))
+        c = CInt(parts(2))
+        d = CInt(parts(3))
         Return 0
 bad_ip_str:
         Return -1
