@@ -52,9 +52,7 @@ Module GNS
         ' Overwrites language.ini with the single line "1" on every start, in the system ANSI code
         ' page.
         __WriterSettings = New StreamWriter(__SettingsFileName, False, Encoding.Default)
-        Dim __operation As String
-        __operation = "1"
-        __WriterSettings.WriteLine(__operation)
+        __WriterSettings.WriteLine("1")
         __WriterSettings.Close()
 
         Console.WriteLine("...Загружен файл настроек...")

@@ -163,7 +163,7 @@ L0:
             If tmp = "." Or tmp = "," Then
                 dpp = i
             Else
-                LunCDbl = LunCInt(Mid(val_Renamed, i, 1), CShort(0)) + LunCDbl * 10
+                LunCDbl = LunCInt(Mid(val_Renamed, i, 1), 0) + LunCDbl * 10
             End If
         Next i
 
@@ -201,7 +201,7 @@ L0:
     'return: value from the registry
     Public Function LunGetValue(ByRef key As String, Optional ByRef defval As String = "") As String
         Dim LEN_VALUE As Integer = 80
-        LunGetValue = New String(Chr(0), CInt(LEN_VALUE)) 'set buffer size
+        LunGetValue = New String(Chr(0), LEN_VALUE) 'set buffer size
 
         ' A missing key or value comes back as "" and becomes defval. Results are cut to 80
         ' characters and trimmed. HKEY_CURRENT_USER makes settings per Windows user.

@@ -62,9 +62,7 @@ Public Module Inicio
         ' Only exceptions that will end the process are shown. Non-terminating ones pass
         ' without a message.
         If e.IsTerminating Then
-            Dim ex As Object
-            ex = e.ExceptionObject
-            MsgBox(ex.ToString, MsgBoxStyle.Critical, "Error - please contact Cyderia Astronomía")
+            MsgBox(e.ExceptionObject.ToString, MsgBoxStyle.Critical, "Error - please contact Cyderia Astronomía")
         End If
     End Sub
 
@@ -115,18 +113,14 @@ Public Module Inicio
         g_timer = g_handBox.timer_Renamed
         timer_count = 0
 
-        Dim s As String
-        s = "LocalPort"
         ' A missing, non-numeric or above-32767 value falls back to 10099, because LunCInt
         ' converts to Short.
-        gLocalPort = LunCInt(LunGetValue(s, "10099"), CShort(10099))
+        gLocalPort = LunCInt(LunGetValue("LocalPort", "10099"), 10099)
 
-        s = "LogFolder"
         ' With no stored folder, the log goes to the user's Documents folder.
-        g_sLogFolder = LunGetValue(s, Environment.GetFolderPath(Environment.SpecialFolder.Personal))
+        g_sLogFolder = LunGetValue("LogFolder", Environment.GetFolderPath(Environment.SpecialFolder.Personal))
 
-        s = "LogEnabled"
-        g_iLogEnabled = LunCInt(LunGetValue(s, "0"), CShort(0))
+        g_iLogEnabled = LunCInt(LunGetValue("LogEnabled", "0"), 0)
 
         frmConfig = New frmConfig
         frmLog = New frmLog
@@ -184,10 +178,10 @@ Public Module Inicio
             ' the result.
             .AllowUnload = False
             .LabelForm()
-            .chkRunMinimized.CheckState = LunCInt(LunGetValue("RunMinimized"), CShort(0))
+            .chkRunMinimized.CheckState = LunCInt(LunGetValue("RunMinimized"), 0)
             ' CheckState 0/1 maps to Unchecked/Checked, and 1 is the value that enables
             ' AddToLog.
-            .chkEnableLog.CheckState = CInt(g_iLogEnabled)
+            .chkEnableLog.CheckState = g_iLogEnabled
             .txtLocalPort.Text = CStr(gLocalPort)
             oldport = gLocalPort
         End With
@@ -204,7 +198,7 @@ Public Module Inicio
                 LunSaveValue("LogEnabled", LunCStr(g_iLogEnabled, "0"))
                 ' Empty or invalid text saves 10099. The listener thread already runs on the
                 ' old port, hence the restart notice.
-                gLocalPort = LunCInt(.txtLocalPort.Text, CShort(10099))
+                gLocalPort = LunCInt(.txtLocalPort.Text, 10099)
                 LunSaveValue("LocalPort", CStr(gLocalPort))
                 If oldport <> gLocalPort Then
                     MsgBox("Changes in the communication settings" & Chr(10) & "will take place next time you open" & Chr(10) & "the application", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Please note!")
